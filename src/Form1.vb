@@ -3,17 +3,17 @@ Public Class Form1
     Private Sub Unpack_Some(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If tara.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
-                For Each item As String In tara.SafeFileNames
-                    ' SafeFileNames holds names only, so each archive is expected in the program
-                    ' folder, wherever it was picked. For example, "lib.tara" becomes "lib", and
-                    ' the script gets "<dir>\lib.tara <dir>\lib".
-                    item = IO.Path.GetFileNameWithoutExtension(item)
+                For Each archive As String In tara.FileNames
+                    ' Each archive is handed on by its full path, wherever it was picked, and
+                    ' unpacks into a folder of its name in the program folder. For example,
+                    ' "<picked>/lib.tara" becomes "lib", and the script gets "<picked>/lib.tara <dir>\lib".
+                    Dim item As String = IO.Path.GetFileNameWithoutExtension(archive)
                     status.Text = "Идет распаковка " + item
                     ' The target folder exists before the script runs. CreateDirectory does
                     ' nothing if it is already there.
                     IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath + "/" + item)
                     Dim pp As New ProcessStartInfo
-                    pp.Arguments = (My.Application.Info.DirectoryPath + "\" + item & ".tara " & My.Application.Info.DirectoryPath & "\" & item)
+                    pp.Arguments = (archive & " " & My.Application.Info.DirectoryPath & "\" & item)
                     pp.CreateNoWindow = False
                     pp.WindowStyle = ProcessWindowStyle.Hidden
                     pp.FileName = "unpacktara.cmd"

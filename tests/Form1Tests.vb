@@ -112,6 +112,20 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub UnpackSomeUnpacksThePickedArchivesIntoTheProgramFolder()
+        MakeArchive(outside, "a")
+        MakeArchive(outside, "b")
+        form.tara.InitialDirectory = outside
+        form.tara.FileName = """a.tara"" ""b.tara"""
+        Click("Button3", DialogResult.Cancel)
+        Assert.Empty(Directory.GetDirectories(dir))
+
+        Click("Button3", DialogResult.OK, DialogResult.OK)
+        AssertHolds(Path.Combine(dir, "a"), "a")
+        AssertHolds(Path.Combine(dir, "b"), "b")
+    End Sub
+
+    <Fact>
     Public Sub DeleteAllRemovesEveryFolderOnlyAfterYes()
         MakeFolder(dir, "a")
         MakeFolder(dir, "b")
