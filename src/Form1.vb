@@ -39,12 +39,12 @@ Public Class Form1
         If folder.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
 
-                ' Only the chosen folder's name is kept. The source path is rebuilt under the
-                ' program folder, and the archive goes there as "<name>.tara".
+                ' The chosen folder is handed on by its full path, wherever it lies, and the
+                ' archive goes to the program folder as "<name>.tara".
                 Dim item As String = IO.Path.GetFileNameWithoutExtension(folder.SelectedPath)
                 status.Text = "Идет упаковка " & item
                 Dim pp As New ProcessStartInfo
-                pp.Arguments = (My.Application.Info.DirectoryPath + "\" + item & " " & My.Application.Info.DirectoryPath & "\" & item & ".tara")
+                pp.Arguments = (folder.SelectedPath & " " & My.Application.Info.DirectoryPath & "\" & item & ".tara")
                 pp.CreateNoWindow = False
                 pp.WindowStyle = ProcessWindowStyle.Hidden
                 pp.FileName = "maketara.cmd"

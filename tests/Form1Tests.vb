@@ -126,6 +126,17 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub PackSomePacksThePickedFolderIntoTheProgramFolder()
+        Dim folderDialog = CType(GetType(Form1).GetProperty("folder", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form), FolderBrowserDialog)
+        folderDialog.SelectedPath = MakeFolder(outside, "libX")
+        Click("Button4", DialogResult.Cancel)
+        Assert.Empty(Directory.GetFiles(dir, "*.tara"))
+
+        Click("Button4", DialogResult.OK, DialogResult.OK)
+        AssertArchiveHolds("libX")
+    End Sub
+
+    <Fact>
     Public Sub DeleteAllRemovesEveryFolderOnlyAfterYes()
         MakeFolder(dir, "a")
         MakeFolder(dir, "b")
