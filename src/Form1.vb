@@ -6,7 +6,8 @@ Public Class Form1
                 For Each archive As String In tara.FileNames
                     ' Each archive is handed on by its full path, wherever it was picked, and
                     ' unpacks into a folder of its name in the program folder. For example,
-                    ' "<picked>/lib.tara" becomes "lib", and the script gets "<picked>/lib.tara <dir>\lib".
+                    ' "<picked>/lib.tara" becomes "lib", and the script gets
+                    ' "<picked>/lib.tara <dir>\lib".
                     Dim item As String = IO.Path.GetFileNameWithoutExtension(archive)
                     status.Text = "Идет распаковка " + item
                     ' The target folder exists before the script runs. CreateDirectory does
