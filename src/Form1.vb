@@ -42,7 +42,7 @@ Public Class Form1
 
                 ' The chosen folder is handed on by its full path, wherever it lies, and the
                 ' archive goes to the program folder as "<name>.tara".
-                Dim item As String = IO.Path.GetFileNameWithoutExtension(folder.SelectedPath)
+                Dim item As String = IO.Path.GetFileName(folder.SelectedPath)
                 status.Text = "Идет упаковка " & item
                 Dim pp As New ProcessStartInfo
                 pp.Arguments = (folder.SelectedPath & " " & My.Application.Info.DirectoryPath & "\" & item & ".tara")
@@ -83,7 +83,7 @@ Public Class Form1
             ' remove unrelated folders first.
             Dim folders() = IO.Directory.GetDirectories(My.Application.Info.DirectoryPath)
             For Each item As String In folders
-                item = IO.Path.GetFileNameWithoutExtension(item)
+                item = IO.Path.GetFileName(item)
                 status.Text = "Идет упаковка " & item
                 Dim pp As New ProcessStartInfo
                 pp.Arguments = (My.Application.Info.DirectoryPath & "\" & item & " " & My.Application.Info.DirectoryPath & "\" & item & ".tara")

@@ -103,12 +103,14 @@ Public Class Form1Tests
     Public Sub PackAllPacksEveryFolderOnlyAfterYes()
         MakeFolder(dir, "a")
         MakeFolder(dir, "b")
+        MakeFolder(dir, "c.1")
         Click("Button2", DialogResult.No)
         Assert.Empty(Directory.GetFiles(dir, "*.tara"))
 
         Click("Button2", DialogResult.Yes, DialogResult.OK)
         AssertArchiveHolds("a")
         AssertArchiveHolds("b")
+        AssertArchiveHolds("c.1")
     End Sub
 
     <Fact>
@@ -134,6 +136,10 @@ Public Class Form1Tests
 
         Click("Button4", DialogResult.OK, DialogResult.OK)
         AssertArchiveHolds("libX")
+
+        folderDialog.SelectedPath = MakeFolder(outside, "lib.2")
+        Click("Button4", DialogResult.OK, DialogResult.OK)
+        AssertArchiveHolds("lib.2")
     End Sub
 
     <Fact>
