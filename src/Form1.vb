@@ -155,6 +155,7 @@ Public Class Form1
             Catch ex As Exception
                 MsgBox("Что-то пошло не так. " + ex.Message)
                 Application.Exit()
+                Exit Sub
             End Try
         Next
         MsgBox("Все папки были удалены.")
