@@ -23,6 +23,7 @@ Public Class Form1
                     ' Waiting here runs the scripts one at a time. The next archive starts only
                     ' after this one exits.
                     prc.WaitForExit()
+                    prc.Dispose()
                 Next
 
                 MsgBox("Распаковка успешно завершена." & vbLf & "Если возникли проблемы с распаковкой архива, обратитесь к разработчику программы.")
@@ -52,6 +53,7 @@ Public Class Form1
                 pp.WorkingDirectory = My.Application.Info.DirectoryPath
                 Dim prc As Process = Process.Start(pp)
                 prc.WaitForExit()
+                prc.Dispose()
 
                 MsgBox("Файл был упакован.")
                 Ready()
@@ -93,6 +95,7 @@ Public Class Form1
                 pp.WorkingDirectory = My.Application.Info.DirectoryPath
                 Dim prc As Process = Process.Start(pp)
                 prc.WaitForExit()
+                prc.Dispose()
             Next
             MsgBox("Все папки были запакованы в .tara." & vbLf & "Если возникли проблемы с упаковкой папок, обратитесь к разработчику программы.")
             Ready()
@@ -126,6 +129,7 @@ Public Class Form1
                 pp.WorkingDirectory = My.Application.Info.DirectoryPath
                 Dim prc As Process = Process.Start(pp)
                 prc.WaitForExit()
+                prc.Dispose()
             Next
             MsgBox("Все файлы были распакованы." & vbLf & "Если возникли проблемы с упаковкой файлов, обратитесь к разработчику программы.")
             Ready()
