@@ -114,8 +114,8 @@ Public Class Form1
         Try
             ' Only *.tara files in the program folder are unpacked. If there are none, the loop is
             ' skipped and the success message still appears.
-            Dim folders() = IO.Directory.GetFiles(My.Application.Info.DirectoryPath, "*.tara")
-            For Each item As String In folders
+            Dim archives() = IO.Directory.GetFiles(My.Application.Info.DirectoryPath, "*.tara")
+            For Each item As String In archives
                 item = IO.Path.GetFileNameWithoutExtension(item)
 
                 status.Text = "Идет распаковка " & item
